@@ -9,8 +9,19 @@ Partial Public Class Form1
     Private Const WM_HOTKEY As Integer = &H312
 
     Private Declare Function UnregisterHotKey Lib "user32" (ByVal hWnd As IntPtr, ByVal id As Integer) As Integer
+    Private Declare Function RegisterHotKey Lib "user32" (ByVal hWnd As IntPtr, ByVal id As Integer, ByVal fsModifiers As Integer, ByVal vk As Integer) As Integer
+
+    ''' <summary>
+    ''' Registers the key for this window and sets lParam to what WM_HOTKEY carries for it: the
+    ''' modifiers in the low word and the key in the high word.
+    ''' </summary>
+    Private Sub RegisterHotKey(ByVal hWnd As IntPtr, ByVal key As Keys, ByVal modifiers As KeyModifiers, ByVal id As Integer, ByRef lParam As IntPtr)
+        lParam = New IntPtr((key << 16) Or modifiers)
+        RegisterHotKey(hWnd, id, modifiers, key)
+    End Sub
 
     Public dirpref, dist, hhh0, hhh As Single
+    Public wind, dir, slope, windV, windH As Single
     Public club As String
 
     ''' <summary>
@@ -441,7 +452,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         UnregisterHotKey(MyBase.Handle, id)
     End Sub
 
@@ -520,7 +531,7 @@ Partial Public Class Form1
         My.Settings.Power = ComboBox2.SelectedIndex
     End Sub
 
-    Private Sub Form1_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Form1_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
         If e.Delta > 0 Then
             TabControl1.SelectedIndex = 0
         ElseIf e.Delta < 0 Then

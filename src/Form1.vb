@@ -44,7 +44,7 @@ Partial Public Class Form1
 
 #End Region
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Lets the form see keys before the focused control, so arrows and paging keys still reach
         ' KeyUp while a text box has focus.
@@ -89,7 +89,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Form1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Form1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
 
         ' Positions are read once before any branch. One key release moves one overlay by one
         ' pixel, picked by the first matching modifier, with Shift tested first.
