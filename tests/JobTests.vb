@@ -12,14 +12,6 @@ Public Class JobTests
 
     Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
 
-    Private Shared Sub Calculator(ByVal f As draranor.Form1)
-        f.TabControl1.SelectedIndex = 0
-        f.RadioButton1.Checked = True
-        f.ComboBox1.SelectedIndex = 0
-        f.ComboBox2.SelectedIndex = 0
-        f.CheckBox2.Checked = False
-    End Sub
-
     <Fact>
     Public Sub Job01_StartMakesForm1TheMainFormAndRestoresTheSettings()
         MyProject.Forms.Form1.Close()
@@ -48,8 +40,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job02_ShotGivesPowerOffsetsDotAndGap()
-        Dim f = Ui.Main()
-        Calculator(f)
+        Dim f = Ui.Calculator()
         Ui.Shot("2", "90", "285.17", "0", "0")
         Assert.Equal({"0", "1"}, {f.Label2.Text, f.Label6.Text})
         Assert.Equal("100.01%", f.Label7.Text)
@@ -62,8 +53,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job03_ClubsWhoseWindowHoldsTheDistanceTurnWhite()
-        Dim f = Ui.Main()
-        Calculator(f)
+        Dim f = Ui.Calculator()
         Ui.Shot("0", "0", "250", "0", "0")
         Assert.Equal(Color.White, f.RadioButton1.BackColor)
         Assert.Equal(Color.White, f.RadioButton2.BackColor)
@@ -73,10 +63,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job04_LogAppendsOneRowToLogCsvInTheWorkingDirectory()
-        Dim f = Ui.Main()
-        Calculator(f)
-        f.ComboBox1.SelectedIndex = 1
-        f.CheckBox2.Checked = True
+        Dim f = Ui.Calculator(box:=1, less2:=True)
         Ui.Shot("2", "90", "285.17", "0", "0")
         Dim here = Environment.CurrentDirectory
         Environment.CurrentDirectory = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
@@ -90,8 +77,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job05_PowerBarShowsAtTheSavedPlaceAndFollowsThePower()
-        Dim f = Ui.Main()
-        Calculator(f)
+        Dim f = Ui.Calculator()
         MySettings.Default.f2x = 300
         MySettings.Default.f2y = 200
         f.CheckBox1.Checked = True
@@ -124,8 +110,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job07_RulerPaintsScaleGapAndHalfMarks()
-        Dim f = Ui.Main()
-        Calculator(f)
+        Dim f = Ui.Calculator()
         f.ComboBox3.SelectedIndex = 5
         Ui.Shot("2", "90", "285.17", "0", "0")
         f.CheckBox5.Checked = True
@@ -258,8 +243,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job14_BoxCheckShowsBoxesOrYardsAndSavesIt()
-        Dim f = Ui.Main()
-        Calculator(f)
+        Dim f = Ui.Calculator()
         f.CheckBox4.Checked = True
         Assert.True(f.Label18.Visible)
         Assert.False(f.Label11.Visible)
@@ -272,8 +256,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job15_BoxesTakeNumbersAndEnterWalksThem()
-        Dim f = Ui.Main()
-        Calculator(f)
+        Dim f = Ui.Calculator()
         For Each c In "a ,/+"
             Dim e As New KeyPressEventArgs(c)
             Ui.Raise(f.TextBox1, "OnKeyPress", e)

@@ -6,16 +6,6 @@ Imports Xunit
 ''' <summary>The rules and branches that the jobs rest on.</summary>
 Public Class RuleTests
 
-    Private Shared Function Calculator(ByVal club As RadioButton, ByVal box As Integer, ByVal less2 As Boolean) As draranor.Form1
-        Dim f = Ui.Main()
-        f.TabControl1.SelectedIndex = 0
-        club.Checked = True
-        f.ComboBox1.SelectedIndex = box
-        f.ComboBox2.SelectedIndex = 0
-        f.CheckBox2.Checked = less2
-        Return f
-    End Function
-
     ''' <summary>A wind of 0.001 leaves the wind-free power showing, to two decimals.</summary>
     <Theory>
     <InlineData("275", "96.92%")>
@@ -23,21 +13,21 @@ Public Class RuleTests
     <InlineData("240", "86.18%")>
     <InlineData("210", "76.53%")>
     Public Sub PowerIsInterpolatedInTheBandOfTheDistance(ByVal dist As String, ByVal shown As String)
-        Dim f = Calculator(Ui.Main().RadioButton1, 0, False)
+        Dim f = Ui.Calculator()
         Ui.Shot("0.001", "0", dist, "0", "0")
         Assert.Equal(shown, f.Label7.Text)
     End Sub
 
     <Fact>
     Public Sub HeightIsHeldWithinMinus22To16()
-        Dim f = Calculator(Ui.Main().RadioButton1, 0, False)
+        Dim f = Ui.Calculator()
         Ui.Shot("0.001", "0", "250", "30", "0")
         Assert.Equal("94.81%", f.Label7.Text)
     End Sub
 
     <Fact>
     Public Sub BoxSettingAndMinus2PickTheDrop()
-        Dim f = Calculator(Ui.Main().RadioButton1, 2, False)
+        Dim f = Ui.Calculator(box:=2)
         Ui.Shot("0.001", "0", "270", "0", "0")
         Assert.Equal("97.82%", f.Label7.Text)
         f.CheckBox2.Checked = True
@@ -48,7 +38,7 @@ Public Class RuleTests
     <InlineData(0, "6.22", "5%")>
     <InlineData(2, "48.081", "50%")>
     Public Sub Bi6iWorksOnA0To60ScaleRaisedByTheBoxSetting(ByVal box As Integer, ByVal dist As String, ByVal shown As String)
-        Dim f = Calculator(Ui.Main().RadioButton15, box, False)
+        Dim f = Ui.Calculator("RadioButton15", box)
         Ui.Shot("0.001", "0", dist, "0", "0")
         Assert.Equal(shown, f.Label7.Text)
     End Sub
@@ -63,7 +53,7 @@ Public Class RuleTests
     Public Sub EachClubWithABlockShowsAPowerAndNamesItself(ByVal button As String, ByVal club As String)
         Dim f = Ui.Main()
         f.Label7.Text = "---%"
-        Calculator(CType(f.TabPage1.Controls(button), RadioButton), 0, False)
+        Ui.Calculator(button)
         Ui.Shot("2", "45", "150", "0", "0")
         Assert.NotEqual("---%", f.Label7.Text)
         Assert.Equal(club, f.club)
@@ -71,7 +61,7 @@ Public Class RuleTests
 
     <Fact>
     Public Sub NoWindOrNoDistanceLeavesTheFigures()
-        Dim f = Calculator(Ui.Main().RadioButton1, 0, False)
+        Dim f = Ui.Calculator()
         Ui.Shot("2", "90", "285.17", "0", "0")
         Ui.Shot("0", "90", "250", "0", "0")
         Ui.Shot("2", "90", "0", "0", "0")
@@ -80,7 +70,7 @@ Public Class RuleTests
 
     <Fact>
     Public Sub TheRadioButton13WindowStartsAt98()
-        Dim f = Calculator(Ui.Main().RadioButton1, 0, False)
+        Dim f = Ui.Calculator()
         Ui.Shot("0", "0", "110", "0", "0")
         Assert.Equal(Color.White, f.RadioButton13.BackColor)
         Ui.Shot("0", "0", "50", "0", "0")

@@ -22,6 +22,17 @@ Friend Module Ui
         target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, New Object() {e})
     End Sub
 
+    ''' <summary>Form1 on its calculator tab, with the named club, the box setting, CheckBox2 and power entry 35.</summary>
+    Function Calculator(Optional ByVal club As String = "RadioButton1", Optional ByVal box As Integer = 0, Optional ByVal less2 As Boolean = False) As draranor.Form1
+        Dim f = Main()
+        f.TabControl1.SelectedIndex = 0
+        CType(f.TabPage1.Controls(club), RadioButton).Checked = True
+        f.ComboBox1.SelectedIndex = box
+        f.ComboBox2.SelectedIndex = 0
+        f.CheckBox2.Checked = less2
+        Return f
+    End Function
+
     ''' <summary>Types the five inputs and leaves the distance box, which reruns every result.</summary>
     Sub Shot(ByVal wind As String, ByVal dir As String, ByVal dist As String, ByVal height As String, ByVal slope As String)
         Dim f = Main()
