@@ -191,7 +191,7 @@ Partial Public Class Form1
     ''' then range, box and percentage with their unit text removed.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim box0 As Byte
+        Dim box0 As Integer
         Dim range, wea, number2 As String
         range = Label11.Text
         wea = Label18.Text
@@ -295,10 +295,9 @@ Partial Public Class Form1
         ' ダイアログを表示する
         If fbd.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             Console.WriteLine(fbd.SelectedPath)
+            sspath = fbd.SelectedPath
+            My.Settings.SSpath = sspath
         End If
-
-        sspath = fbd.SelectedPath
-        My.Settings.SSpath = sspath
 
         fbd.Dispose()
     End Sub

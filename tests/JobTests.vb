@@ -70,6 +70,10 @@ Public Class JobTests
         Try
             f.Button1.PerformClick()
             Assert.Equal({"35,2,90,285.17,0,0,93,t1w,2.94,1.96,101.7"}, File.ReadAllLines("log.csv"))
+            ' With no box entry, CheckBox2 still takes 2 off the 0.
+            f.ComboBox1.SelectedIndex = -1
+            f.Button1.PerformClick()
+            Assert.Equal("-2", File.ReadAllLines("log.csv")(1).Split(","c)(6))
         Finally
             Environment.CurrentDirectory = here
         End Try
@@ -182,21 +186,23 @@ Public Class JobTests
         Dim f = Ui.Main()
         MySettings.Default.SSpath = ""
         f.TabControl1.SelectedIndex = 1
-        ' Mono's dialog: pick the home folder in its tree and press OK.
-        Dim driver As New Timer With {.Interval = 200}
-        AddHandler driver.Tick,
-            Sub()
-                driver.Stop()
-                Dim dialog = Application.OpenForms.Cast(Of Form).Last()
-                Dim tree = dialog.Controls.OfType(Of TreeView).Single()
-                tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Personal")
-                dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
-            End Sub
-        driver.Start()
-        f.Button5.PerformClick()
         Dim home = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
-        Assert.Equal(home, MySettings.Default.SSpath)
-        Assert.Equal(home, f.sspath)
+        ' Mono's dialog: pick the home folder in its tree and press OK, then open it again and cancel.
+        For Each press In {"OK", "Cancel"}
+            Dim driver As New Timer With {.Interval = 200}
+            AddHandler driver.Tick,
+                Sub()
+                    driver.Stop()
+                    Dim dialog = Application.OpenForms.Cast(Of Form).Last()
+                    Dim tree = dialog.Controls.OfType(Of TreeView).Single()
+                    If press = "OK" Then tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Personal")
+                    dialog.Controls.OfType(Of Button).First(Function(b) b.Text = press).PerformClick()
+                End Sub
+            driver.Start()
+            f.Button5.PerformClick()
+            Assert.Equal(home, MySettings.Default.SSpath)
+            Assert.Equal(home, f.sspath)
+        Next
         MySettings.Default.SSpath = ""
     End Sub
 
