@@ -309,7 +309,7 @@ Partial Public Class Form1
         Dim fnames, toname As String
         Dim x, y, w, h As Int32
         ListBox1.Items.Clear()
-        If Not PictureBox1.Image Is Nothing Then PictureBox1.Image = Nothing
+        If Not PictureBox1.Image Is Nothing Then PictureBox1.Image.Dispose() : PictureBox1.Image = Nothing
 
         If My.Settings.SSpath <> "" Then
 
@@ -446,6 +446,7 @@ Partial Public Class Form1
             ' lasts until the next repaint.
             PictureBox1.Refresh()
             g.DrawLine(Pens.Red, 84, 86, xp, yp)
+            g.Dispose()
 
 
         End If

@@ -27,6 +27,7 @@ Public Class Form3
             ' Refresh wipes the previous line before the new one is drawn.
             Me.Refresh()
             mGraphics.DrawLine(Pens.Red, 40, 40, X, Y)
+            mGraphics.Dispose()
             Form1.TextBox2.Focus()
 
         End If

@@ -36,8 +36,8 @@ Public Class Form4
                 Me.Size = New Size(800, 40)
             Case 2
                 stepnum = 1024
-                PictureBox1.Size = New Size(1028, 40)
-                Me.Size = New Size(1028, 40)
+                PictureBox1.Size = New Size(1024, 40)
+                Me.Size = New Size(1024, 40)
             Case 3
                 stepnum = 1280
                 PictureBox1.Size = New Size(1280, 40)
@@ -121,23 +121,23 @@ Public Class Form4
 
         'plotting gap
         Select Case gap
-            Case Is <= -9.0F
+            Case Is < -9.0F
                 e.Graphics.DrawLine(Pens.Red, x - gapx + 10 * sign, 0.0F, x - gapx + 10 * sign, 40.0F)
-            Case Is <= -8.0F
+            Case Is < -8.0F
                 e.Graphics.DrawLine(Pens.Red, x - gapx + 9 * sign, 0.0F, x - gapx + 9 * sign, 40.0F)
-            Case Is <= -7.0F
+            Case Is < -7.0F
                 e.Graphics.DrawLine(Pens.Red, x - gapx + 8 * sign, 0.0F, x - gapx + 8 * sign, 40.0F)
-            Case Is <= -6.0F
+            Case Is < -6.0F
                 e.Graphics.DrawLine(Pens.Red, x - gapx + 7 * sign, 0.0F, x - gapx + 7 * sign, 40.0F)
-            Case Is <= -5.0F
+            Case Is < -5.0F
                 e.Graphics.DrawLine(Pens.Red, x - gapx + 6 * sign, 0.0F, x - gapx + 6 * sign, 40.0F)
-            Case Is <= -4.0F
+            Case Is < -4.0F
                 e.Graphics.DrawLine(Pens.Red, x - gapx + 5 * sign, 0.0F, x - gapx + 5 * sign, 40.0F)
-            Case Is <= -3.0F
+            Case Is < -3.0F
                 e.Graphics.DrawLine(Pens.Red, x - gapx + 4 * sign, 0.0F, x - gapx + 4 * sign, 40.0F)
-            Case Is <= -2.0F
+            Case Is < -2.0F
                 e.Graphics.DrawLine(Pens.Red, x - gapx + 3 * sign, 0.0F, x - gapx + 3 * sign, 40.0F)
-            Case Is <= -1.0F
+            Case Is < -1.0F
                 e.Graphics.DrawLine(Pens.Red, x - gapx + 2 * sign, 0.0F, x - gapx + 2 * sign, 40.0F)
             Case Is < 0.0F
                 e.Graphics.DrawLine(Pens.Red, x - gapx + 1 * sign, 0.0F, x - gapx + 1 * sign, 40.0F)
@@ -397,5 +397,6 @@ Public Class Form4
                 End Select
             End If
         End If
+        alpha.Dispose()
     End Sub
 End Class
