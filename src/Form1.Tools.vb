@@ -40,7 +40,7 @@ Partial Public Class Form1
         TextBox3.Focus()
     End Sub
 
-    Private Sub Label10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox3.Validated, TextBox4.Validated
+    Private Sub MarkClubRanges(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox3.Validated, TextBox4.Validated
         Dim xr100, xr95, xr90, xr85, xr80, xr75, xr70, xr65, xls100, xls95, xls90, xros, xm3, xm31, xm32, xm33, xm34, xm35, xl4, xl41, xl42, xls, xm1, xm2, xl1, xl2, xlw2, xlw, xs0 As Single
         ' Work on a copy so the stored elevation in hhh0 is left unclamped.
         hhh = hhh0

@@ -1,6 +1,6 @@
 Public Class Form3
     'was going to be a compass. ended up being a distraction when transforming textures.
-    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, Me.MouseMove
+    Private Sub Form3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, Me.MouseMove
 
 
         Dim Location = Me.PointToClient(MousePosition)
