@@ -31,9 +31,9 @@ Partial Public Class Form1
             dist = CSng("0")
         End If
         If IsNumeric(TextBox4.Text) = True Then
-            hhh0 = CSng(TextBox4.Text)
+            heightDiff = CSng(TextBox4.Text)
         Else
-            hhh0 = CSng("0")
+            heightDiff = CSng("0")
         End If
         If IsNumeric(TextBox5.Text) = True Then
             slope = CSng(TextBox5.Text)
@@ -46,12 +46,12 @@ Partial Public Class Form1
             dist = 0
         End If
         ' The height difference is held to -22..16 before any fitted polynomial below uses it. So
-        ' hhh0 = 30 is evaluated as 16.
-        Select Case hhh0
+        ' heightDiff = 30 is evaluated as 16.
+        Select Case heightDiff
             Case Is < -22
-                hhh0 = -22
+                heightDiff = -22
             Case Is > 16
-                hhh0 = 16
+                heightDiff = 16
         End Select
         Dim base0, base1, base2, base3, base4 As Single
         Dim baseHor0, baseHor1, baseHor2, baseHor3, baseHor4 As Single
@@ -87,7 +87,7 @@ Partial Public Class Form1
                     ' Each loft entry scales the height difference before the polynomials use it.
                     ' Entry 25 is the reference with factor 1, higher entries shrink it and lower
                     ' entries enlarge it.
-                    hhh = hhh0 * 0.908521303258145
+                    effectiveHeight = heightDiff * 0.908521303258145
                     base0 = 285.17
                     base1 = 268.68
                     base2 = 252.33
@@ -105,7 +105,7 @@ Partial Public Class Form1
                     baseVer4 = 0.57947
 
                 Case 34
-                    hhh = hhh0 * 0.917293233082707
+                    effectiveHeight = heightDiff * 0.917293233082707
                     base0 = 283.18
                     base1 = 266.72
                     base2 = 250.4
@@ -123,7 +123,7 @@ Partial Public Class Form1
                     baseVer4 = 0.57674
 
                 Case 33
-                    hhh = hhh0 * 0.926065162907268
+                    effectiveHeight = heightDiff * 0.926065162907268
                     base0 = 281.18
                     base1 = 264.74
                     base2 = 248.45
@@ -141,7 +141,7 @@ Partial Public Class Form1
                     baseVer4 = 0.57126
 
                 Case 32
-                    hhh = hhh0 * 0.934837092731829
+                    effectiveHeight = heightDiff * 0.934837092731829
                     base0 = 279.17
                     base1 = 262.75
                     base2 = 246.5
@@ -159,7 +159,7 @@ Partial Public Class Form1
                     baseVer4 = 0.56852
 
                 Case 31
-                    hhh = hhh0 * 0.943609022556391
+                    effectiveHeight = heightDiff * 0.943609022556391
                     base0 = 277.14
                     base1 = 260.75
                     base2 = 244.52
@@ -177,7 +177,7 @@ Partial Public Class Form1
                     baseVer4 = 0.56578
 
                 Case 30
-                    hhh = hhh0 * 0.953634085213032
+                    effectiveHeight = heightDiff * 0.953634085213032
                     base0 = 275.1
                     base1 = 258.73
                     base2 = 242.54
@@ -194,7 +194,7 @@ Partial Public Class Form1
                     baseVer3 = 0.65473
                     baseVer4 = 0.56031
                 Case 29
-                    hhh = hhh0 * 0.961779448621554
+                    effectiveHeight = heightDiff * 0.961779448621554
                     base0 = 273.04
                     base1 = 256.7
                     base2 = 240.54
@@ -211,7 +211,7 @@ Partial Public Class Form1
                     baseVer3 = 0.652
                     baseVer4 = 0.55483
                 Case 28
-                    hhh = hhh0 * 0.971177944862155
+                    effectiveHeight = heightDiff * 0.971177944862155
                     base0 = 270.97
                     base1 = 254.65
                     base2 = 238.53
@@ -229,7 +229,7 @@ Partial Public Class Form1
                     baseVer4 = 0.5521
 
                 Case 27
-                    hhh = hhh0 * 0.981203007518797
+                    effectiveHeight = heightDiff * 0.981203007518797
                     base0 = 268.88
                     base1 = 252.59
                     base2 = 236.5
@@ -248,7 +248,7 @@ Partial Public Class Form1
 
 
                 Case 26
-                    hhh = hhh0 * 0.990601503759399
+                    effectiveHeight = heightDiff * 0.990601503759399
                     base0 = 266.78
                     base1 = 250.51
                     base2 = 234.46
@@ -267,7 +267,7 @@ Partial Public Class Form1
 
                 Case 25
                     ' Reference entry: the height difference is used unscaled.
-                    hhh = hhh0
+                    effectiveHeight = heightDiff
                     base0 = 264.66
                     base1 = 248.42
                     base2 = 232.4
@@ -285,7 +285,7 @@ Partial Public Class Form1
                     baseVer4 = 0.54114
 
                 Case 24
-                    hhh = hhh0 * 1.01065162907268
+                    effectiveHeight = heightDiff * 1.01065162907268
                     base0 = 262.52
                     base1 = 246.31
                     base2 = 230.33
@@ -302,7 +302,7 @@ Partial Public Class Form1
                     baseVer3 = 0.63283
                     baseVer4 = 0.53841
                 Case 23
-                    hhh = hhh0 * 1.02130325814536
+                    effectiveHeight = heightDiff * 1.02130325814536
                     base0 = 260.37
                     base1 = 244.19
                     base2 = 228.24
@@ -319,7 +319,7 @@ Partial Public Class Form1
                     baseVer3 = 0.62736
                     baseVer4 = 0.53567
                 Case 22
-                    hhh = hhh0 * 1.03132832080201
+                    effectiveHeight = heightDiff * 1.03132832080201
                     base0 = 258.2
                     base1 = 242.05
                     base2 = 226.14
@@ -336,7 +336,7 @@ Partial Public Class Form1
                     baseVer3 = 0.62188
                     baseVer4 = 0.53293
                 Case 21
-                    hhh = hhh0 * 1.04197994987469
+                    effectiveHeight = heightDiff * 1.04197994987469
                     base0 = 256.02
                     base1 = 239.9
                     base2 = 224.03
@@ -353,7 +353,7 @@ Partial Public Class Form1
                     baseVer3 = 0.61914
                     baseVer4 = 0.52472
                 Case 20
-                    hhh = hhh0 * 1.05263157894737
+                    effectiveHeight = heightDiff * 1.05263157894737
                     base0 = 253.81
                     base1 = 237.73
                     base2 = 221.89
@@ -370,7 +370,7 @@ Partial Public Class Form1
                     baseVer3 = 0.61367
                     baseVer4 = 0.52198
                 Case 19
-                    hhh = hhh0 * 1.06453634085213
+                    effectiveHeight = heightDiff * 1.06453634085213
                     base0 = 251.59
                     base1 = 235.54
                     base2 = 219.75
@@ -387,7 +387,7 @@ Partial Public Class Form1
                     baseVer3 = 0.60819
                     baseVer4 = 0.5165
                 Case 18
-                    hhh = hhh0 * 1.07581453634085
+                    effectiveHeight = heightDiff * 1.07581453634085
                     base0 = 249.36
                     base1 = 233.33
                     base2 = 217.58
@@ -404,7 +404,7 @@ Partial Public Class Form1
                     baseVer3 = 0.60545
                     baseVer4 = 0.51377
                 Case 17
-                    hhh = hhh0 * 1.08709273182957
+                    effectiveHeight = heightDiff * 1.08709273182957
                     base0 = 247.1
                     base1 = 231.11
                     base2 = 215.4
@@ -421,7 +421,7 @@ Partial Public Class Form1
                     baseVer3 = 0.59998
                     baseVer4 = 0.51103
                 Case 16
-                    hhh = hhh0 * 1.09962406015038
+                    effectiveHeight = heightDiff * 1.09962406015038
                     base0 = 244.83
                     base1 = 228.87
                     base2 = 213.21
@@ -438,7 +438,7 @@ Partial Public Class Form1
                     baseVer3 = 0.5945
                     baseVer4 = 0.50829
                 Case 15
-                    hhh = hhh0 * 1.11152882205514
+                    effectiveHeight = heightDiff * 1.11152882205514
                     base0 = 242.54
                     base1 = 226.62
                     base2 = 210.99
@@ -455,17 +455,17 @@ Partial Public Class Form1
                     baseVer3 = 0.59176
                     baseVer4 = 0.50282
             End Select
-            ' The fitted fall terms, one per power anchor (0 = 100 %, 4 = 80 %). At hhh = 0 each
+            ' The fitted fall terms, one per power anchor (0 = 100 %, 4 = 80 %). At effectiveHeight = 0 each
             ' reduces to its constant, for example fall0 = 0.79727.
-            fall0 = 0.79727 + 0.00088098 * hhh + 0.000022075 * hhh ^ 2 - 0.0000011005 * hhh ^ 3 + 0.000000019698 * hhh ^ 4 + 0.0000000068385 * hhh ^ 5 + 0.00000000017917 * hhh ^ 6
-            fall1 = 0.8001 + 0.0013222 * hhh + 0.000058403 * hhh ^ 2 + 0.0000022853 * hhh ^ 3 + 0.000000063275 * hhh ^ 4 + 0.00000000026887 * hhh ^ 5
-            fall2 = 0.80239 + 0.0020716 * hhh + 0.000080587 * hhh ^ 2 + 0.0000015407 * hhh ^ 3 + 0.00000021889 * hhh ^ 4 + 0.000000016906 * hhh ^ 5 + 0.00000000034756 * hhh ^ 6
-            fall3 = 0.80214 + 0.0025719 * hhh + 0.00018577 * hhh ^ 2 + 0.000013078 * hhh ^ 3 - 0.000000072817 * hhh ^ 4 - 0.00000005377 * hhh ^ 5 + 0.0000000013297 * hhh ^ 6 + 0.00000000028602 * hhh ^ 7 + 0.0000000000069637 * hhh ^ 8
-            fall4 = 0.80105 + 0.0034289 * hhh + 0.00033337 * hhh ^ 2 + 0.000020813 * hhh ^ 3 - 0.0000013702 * hhh ^ 4 - 0.00000011296 * hhh ^ 5 + 0.00000001012 * hhh ^ 6 + 0.00000000093985 * hhh ^ 7 + 0.000000000018978 * hhh ^ 8
+            fall0 = 0.79727 + 0.00088098 * effectiveHeight + 0.000022075 * effectiveHeight ^ 2 - 0.0000011005 * effectiveHeight ^ 3 + 0.000000019698 * effectiveHeight ^ 4 + 0.0000000068385 * effectiveHeight ^ 5 + 0.00000000017917 * effectiveHeight ^ 6
+            fall1 = 0.8001 + 0.0013222 * effectiveHeight + 0.000058403 * effectiveHeight ^ 2 + 0.0000022853 * effectiveHeight ^ 3 + 0.000000063275 * effectiveHeight ^ 4 + 0.00000000026887 * effectiveHeight ^ 5
+            fall2 = 0.80239 + 0.0020716 * effectiveHeight + 0.000080587 * effectiveHeight ^ 2 + 0.0000015407 * effectiveHeight ^ 3 + 0.00000021889 * effectiveHeight ^ 4 + 0.000000016906 * effectiveHeight ^ 5 + 0.00000000034756 * effectiveHeight ^ 6
+            fall3 = 0.80214 + 0.0025719 * effectiveHeight + 0.00018577 * effectiveHeight ^ 2 + 0.000013078 * effectiveHeight ^ 3 - 0.000000072817 * effectiveHeight ^ 4 - 0.00000005377 * effectiveHeight ^ 5 + 0.0000000013297 * effectiveHeight ^ 6 + 0.00000000028602 * effectiveHeight ^ 7 + 0.0000000000069637 * effectiveHeight ^ 8
+            fall4 = 0.80105 + 0.0034289 * effectiveHeight + 0.00033337 * effectiveHeight ^ 2 + 0.000020813 * effectiveHeight ^ 3 - 0.0000013702 * effectiveHeight ^ 4 - 0.00000011296 * effectiveHeight ^ 5 + 0.00000001012 * effectiveHeight ^ 6 + 0.00000000093985 * effectiveHeight ^ 7 + 0.000000000018978 * effectiveHeight ^ 8
 
             ' ComboBox1 index 0..3 selects multiplier 0, 5, 10 or 15, and CheckBox2 adds 2 to it.
             ' An index outside 0..3 leaves every drop at zero. Example: index 2 with the box
-            ' unchecked, hhh = 0, gives drop0 = 7.97.
+            ' unchecked, effectiveHeight = 0, gives drop0 = 7.97.
             If ComboBox1.SelectedIndex = 0 And CheckBox2.Checked = False Then
                 drop0 = 0
                 drop1 = 0
@@ -518,26 +518,26 @@ Partial Public Class Form1
 
             ' Carry distance at each power anchor: car0 is at 100 %, car1 at 95 %, and so on to
             ' car4 at 80 %. It is the base value, less the drop, less a height polynomial. With
-            ' entry 35, hhh = 0 and no drop, car0 = 285.17.
-            car0 = base0 - drop0 - 0.78029 * hhh - 0.0094205 * hhh ^ 2 - 0.00017637 * hhh ^ 3 - 0.0000027876 * hhh ^ 4
-            car1 = base1 - drop1 - 0.94499 * hhh - 0.013598 * hhh ^ 2 - 0.00032756 * hhh ^ 3 - 0.0000060084 * hhh ^ 4
-            car2 = base2 - drop2 - 1.1213 * hhh - 0.019217 * hhh ^ 2 - 0.00061558 * hhh ^ 3 - 0.000013237 * hhh ^ 4
-            car3 = base3 - drop3 - 1.3252 * hhh - 0.021946 * hhh ^ 2 - 0.00078293 * hhh ^ 3 - 0.000049664 * hhh ^ 4 - 0.0000012404 * hhh ^ 5
-            car4 = base4 - drop4 - 1.53 * hhh - 0.038978 * hhh ^ 2 - 0.0019348 * hhh ^ 3 + 0.000028856 * hhh ^ 4 + 0.0000086934 * hhh ^ 5 - 0.00000019397 * hhh ^ 6 - 0.000000041948 * hhh ^ 7 - 0.0000000010193 * hhh ^ 8
+            ' entry 35, effectiveHeight = 0 and no drop, car0 = 285.17.
+            car0 = base0 - drop0 - 0.78029 * effectiveHeight - 0.0094205 * effectiveHeight ^ 2 - 0.00017637 * effectiveHeight ^ 3 - 0.0000027876 * effectiveHeight ^ 4
+            car1 = base1 - drop1 - 0.94499 * effectiveHeight - 0.013598 * effectiveHeight ^ 2 - 0.00032756 * effectiveHeight ^ 3 - 0.0000060084 * effectiveHeight ^ 4
+            car2 = base2 - drop2 - 1.1213 * effectiveHeight - 0.019217 * effectiveHeight ^ 2 - 0.00061558 * effectiveHeight ^ 3 - 0.000013237 * effectiveHeight ^ 4
+            car3 = base3 - drop3 - 1.3252 * effectiveHeight - 0.021946 * effectiveHeight ^ 2 - 0.00078293 * effectiveHeight ^ 3 - 0.000049664 * effectiveHeight ^ 4 - 0.0000012404 * effectiveHeight ^ 5
+            car4 = base4 - drop4 - 1.53 * effectiveHeight - 0.038978 * effectiveHeight ^ 2 - 0.0019348 * effectiveHeight ^ 3 + 0.000028856 * effectiveHeight ^ 4 + 0.0000086934 * effectiveHeight ^ 5 - 0.00000019397 * effectiveHeight ^ 6 - 0.000000041948 * effectiveHeight ^ 7 - 0.0000000010193 * effectiveHeight ^ 8
             ' Sideways wind factor at each power anchor, using the same 100..80 % spacing as car.
-            hor0 = baseHor0 - 0.014502 * hhh - 0.0001202 * hhh ^ 2 - 0.00000081268 * hhh ^ 3 + 0.000000053928 * hhh ^ 4
-            hor1 = baseHor1 - 0.015277 * hhh - 0.00012293 * hhh ^ 2 - 0.0000016965 * hhh ^ 3 - 0.000000053613 * hhh ^ 4
-            hor2 = baseHor2 - 0.015463 * hhh - 0.00015257 * hhh ^ 2 - 0.0000040147 * hhh ^ 3 - 0.000000070582 * hhh ^ 4
-            hor3 = baseHor3 - 0.015806 * hhh - 0.00020334 * hhh ^ 2 - 0.0000064268 * hhh ^ 3 - 0.00000011926 * hhh ^ 4
-            hor4 = baseHor4 - 0.016735 * hhh - 0.000157 * hhh ^ 2 + 0.0000039168 * hhh ^ 3 - 0.00000029384 * hhh ^ 4 - 0.000000051118 * hhh ^ 5 - 0.0000000013028 * hhh ^ 6
+            hor0 = baseHor0 - 0.014502 * effectiveHeight - 0.0001202 * effectiveHeight ^ 2 - 0.00000081268 * effectiveHeight ^ 3 + 0.000000053928 * effectiveHeight ^ 4
+            hor1 = baseHor1 - 0.015277 * effectiveHeight - 0.00012293 * effectiveHeight ^ 2 - 0.0000016965 * effectiveHeight ^ 3 - 0.000000053613 * effectiveHeight ^ 4
+            hor2 = baseHor2 - 0.015463 * effectiveHeight - 0.00015257 * effectiveHeight ^ 2 - 0.0000040147 * effectiveHeight ^ 3 - 0.000000070582 * effectiveHeight ^ 4
+            hor3 = baseHor3 - 0.015806 * effectiveHeight - 0.00020334 * effectiveHeight ^ 2 - 0.0000064268 * effectiveHeight ^ 3 - 0.00000011926 * effectiveHeight ^ 4
+            hor4 = baseHor4 - 0.016735 * effectiveHeight - 0.000157 * effectiveHeight ^ 2 + 0.0000039168 * effectiveHeight ^ 3 - 0.00000029384 * effectiveHeight ^ 4 - 0.000000051118 * effectiveHeight ^ 5 - 0.0000000013028 * effectiveHeight ^ 6
             ' Along-axis wind factor at each power anchor, using the same spacing.
-            ver0 = baseVer0 - 0.012384 * hhh - 0.000095427 * hhh ^ 2 - 0.0000010215 * hhh ^ 3
-            ver1 = baseVer1 - 0.012794 * hhh - 0.00011883 * hhh ^ 2 - 0.0000018058 * hhh ^ 3
-            ver2 = baseVer2 - 0.013221 * hhh - 0.00015678 * hhh ^ 2 - 0.0000028006 * hhh ^ 3
-            ver3 = baseVer3 - 0.01303 * hhh - 0.00015487 * hhh ^ 2 - 0.0000079648 * hhh ^ 3 - 0.00000021142 * hhh ^ 4
-            ver4 = baseVer4 - 0.014365 * hhh - 0.00010979 * hhh ^ 2 + 0.000010454 * hhh ^ 3 - 0.00000033934 * hhh ^ 4 - 0.000000087084 * hhh ^ 5 - 0.0000000024056 * hhh ^ 6
+            ver0 = baseVer0 - 0.012384 * effectiveHeight - 0.000095427 * effectiveHeight ^ 2 - 0.0000010215 * effectiveHeight ^ 3
+            ver1 = baseVer1 - 0.012794 * effectiveHeight - 0.00011883 * effectiveHeight ^ 2 - 0.0000018058 * effectiveHeight ^ 3
+            ver2 = baseVer2 - 0.013221 * effectiveHeight - 0.00015678 * effectiveHeight ^ 2 - 0.0000028006 * effectiveHeight ^ 3
+            ver3 = baseVer3 - 0.01303 * effectiveHeight - 0.00015487 * effectiveHeight ^ 2 - 0.0000079648 * effectiveHeight ^ 3 - 0.00000021142 * effectiveHeight ^ 4
+            ver4 = baseVer4 - 0.014365 * effectiveHeight - 0.00010979 * effectiveHeight ^ 2 + 0.000010454 * effectiveHeight ^ 3 - 0.00000033934 * effectiveHeight ^ 4 - 0.000000087084 * effectiveHeight ^ 5 - 0.0000000024056 * effectiveHeight ^ 6
 
-            ' Change per 1 % of power within each 5 % band. Example: entry 35 at hhh = 0 gives
+            ' Change per 1 % of power within each 5 % band. Example: entry 35 at effectiveHeight = 0 gives
             ' carStep0 = (285.17 - 268.68) / 5 = 3.298.
             carStep0 = (car0 - car1) / 5
             carStep1 = (car1 - car2) / 5
@@ -751,24 +751,24 @@ Partial Public Class Form1
             ' This club has no loft entry, drop table or slope term in the first-pass drift. Each
             ' club block is its own If, so if more than one button were checked, the later block's
             ' outputs would be the ones left.
-            hhh = hhh0
-            ' Carry anchors at 100, 95, 90, 85 and 80 % are fitted directly in hhh. The height
+            effectiveHeight = heightDiff
+            ' Carry anchors at 100, 95, 90, 85 and 80 % are fitted directly in effectiveHeight. The height
             ' difference is unscaled.
-            car0 = 247.86 - 0.71408 * hhh - 0.0079515 * hhh ^ 2 - 0.00013481 * hhh ^ 3 - 0.0000020375 * hhh ^ 4
-            car1 = 233.16 - 0.84495 * hhh - 0.010776 * hhh ^ 2 - 0.0002283 * hhh ^ 3 - 0.0000042739 * hhh ^ 4
-            car2 = 218.72 - 0.98339 * hhh - 0.014452 * hhh ^ 2 - 0.0003848 * hhh ^ 3 - 0.0000081836 * hhh ^ 4
-            car3 = 204.65 - 1.1235 * hhh - 0.018937 * hhh ^ 2 - 0.00065404 * hhh ^ 3 - 0.000016008 * hhh ^ 4
-            car4 = 190.97 - 1.2896 * hhh - 0.020888 * hhh ^ 2 - 0.00066856 * hhh ^ 3 - 0.00004649 * hhh ^ 4 - 0.0000013196 * hhh ^ 5
-            hor0 = 1.4615 - 0.014292 * hhh - 0.00012865 * hhh ^ 2 - 0.0000014907 * hhh ^ 3 + 0.00000010187 * hhh ^ 4
-            hor1 = 1.2443 - 0.014638 * hhh - 0.00014593 * hhh ^ 2 - 0.000002599 * hhh ^ 3 + 0.000000070566 * hhh ^ 4
-            hor2 = 1.0613 - 0.015404 * hhh - 0.00016689 * hhh ^ 2 - 0.0000017868 * hhh ^ 3 + 0.000000072275 * hhh ^ 4
-            hor3 = 0.90724 - 0.015364 * hhh - 0.0001313 * hhh ^ 2 - 0.0000050601 * hhh ^ 3 - 0.00000016447 * hhh ^ 4
-            hor4 = 0.78029 - 0.015806 * hhh - 0.00019515 * hhh ^ 2 - 0.0000047984 * hhh ^ 3 - 0.000000046097 * hhh ^ 4
-            ver0 = 1.112 - 0.012296 * hhh - 0.000061642 * hhh ^ 2 - 0.0000012794 * hhh ^ 3 - 0.000000057478 * hhh ^ 4
-            ver1 = 0.95429 - 0.012795 * hhh - 0.00010895 * hhh ^ 2 - 0.000001009 * hhh ^ 3 + 0.000000029592 * hhh ^ 4
-            ver2 = 0.81988 - 0.012898 * hhh - 0.00013203 * hhh ^ 2 - 0.0000024786 * hhh ^ 3 + 0.000000016503 * hhh ^ 4
-            ver3 = 0.70778 - 0.012965 * hhh - 0.00012494 * hhh ^ 2 - 0.0000048245 * hhh ^ 3 - 0.00000012406 * hhh ^ 4
-            ver4 = 0.61477 - 0.013045 * hhh - 0.0001471 * hhh ^ 2 - 0.0000072927 * hhh ^ 3 - 0.00000021341 * hhh ^ 4
+            car0 = 247.86 - 0.71408 * effectiveHeight - 0.0079515 * effectiveHeight ^ 2 - 0.00013481 * effectiveHeight ^ 3 - 0.0000020375 * effectiveHeight ^ 4
+            car1 = 233.16 - 0.84495 * effectiveHeight - 0.010776 * effectiveHeight ^ 2 - 0.0002283 * effectiveHeight ^ 3 - 0.0000042739 * effectiveHeight ^ 4
+            car2 = 218.72 - 0.98339 * effectiveHeight - 0.014452 * effectiveHeight ^ 2 - 0.0003848 * effectiveHeight ^ 3 - 0.0000081836 * effectiveHeight ^ 4
+            car3 = 204.65 - 1.1235 * effectiveHeight - 0.018937 * effectiveHeight ^ 2 - 0.00065404 * effectiveHeight ^ 3 - 0.000016008 * effectiveHeight ^ 4
+            car4 = 190.97 - 1.2896 * effectiveHeight - 0.020888 * effectiveHeight ^ 2 - 0.00066856 * effectiveHeight ^ 3 - 0.00004649 * effectiveHeight ^ 4 - 0.0000013196 * effectiveHeight ^ 5
+            hor0 = 1.4615 - 0.014292 * effectiveHeight - 0.00012865 * effectiveHeight ^ 2 - 0.0000014907 * effectiveHeight ^ 3 + 0.00000010187 * effectiveHeight ^ 4
+            hor1 = 1.2443 - 0.014638 * effectiveHeight - 0.00014593 * effectiveHeight ^ 2 - 0.000002599 * effectiveHeight ^ 3 + 0.000000070566 * effectiveHeight ^ 4
+            hor2 = 1.0613 - 0.015404 * effectiveHeight - 0.00016689 * effectiveHeight ^ 2 - 0.0000017868 * effectiveHeight ^ 3 + 0.000000072275 * effectiveHeight ^ 4
+            hor3 = 0.90724 - 0.015364 * effectiveHeight - 0.0001313 * effectiveHeight ^ 2 - 0.0000050601 * effectiveHeight ^ 3 - 0.00000016447 * effectiveHeight ^ 4
+            hor4 = 0.78029 - 0.015806 * effectiveHeight - 0.00019515 * effectiveHeight ^ 2 - 0.0000047984 * effectiveHeight ^ 3 - 0.000000046097 * effectiveHeight ^ 4
+            ver0 = 1.112 - 0.012296 * effectiveHeight - 0.000061642 * effectiveHeight ^ 2 - 0.0000012794 * effectiveHeight ^ 3 - 0.000000057478 * effectiveHeight ^ 4
+            ver1 = 0.95429 - 0.012795 * effectiveHeight - 0.00010895 * effectiveHeight ^ 2 - 0.000001009 * effectiveHeight ^ 3 + 0.000000029592 * effectiveHeight ^ 4
+            ver2 = 0.81988 - 0.012898 * effectiveHeight - 0.00013203 * effectiveHeight ^ 2 - 0.0000024786 * effectiveHeight ^ 3 + 0.000000016503 * effectiveHeight ^ 4
+            ver3 = 0.70778 - 0.012965 * effectiveHeight - 0.00012494 * effectiveHeight ^ 2 - 0.0000048245 * effectiveHeight ^ 3 - 0.00000012406 * effectiveHeight ^ 4
+            ver4 = 0.61477 - 0.013045 * effectiveHeight - 0.0001471 * effectiveHeight ^ 2 - 0.0000072927 * effectiveHeight ^ 3 - 0.00000021341 * effectiveHeight ^ 4
 
 
             carStep0 = (car0 - car1) / 5
@@ -925,22 +925,22 @@ Partial Public Class Form1
         '-------------------------------------------------------------------------------------------------------------
         If RadioButton6.Checked = True Then
             ' Same scheme as the block above, with its own fitted anchors and no drop table.
-            hhh = hhh0
-            car0 = 229.93 - 0.67887 * hhh - 0.0072656 * hhh ^ 2 - 0.0001149 * hhh ^ 3 - 0.0000016504 * hhh ^ 4
-            car1 = 216.52 - 0.78805 * hhh - 0.009539 * hhh ^ 2 - 0.00018235 * hhh ^ 3 - 0.0000030728 * hhh ^ 4
-            car2 = 203.39 - 0.90096 * hhh - 0.01229 * hhh ^ 2 - 0.00028879 * hhh ^ 3 - 0.0000056569 * hhh ^ 4
-            car3 = 190.63 - 1.015 * hhh - 0.015614 * hhh ^ 2 - 0.00045746 * hhh ^ 3 - 0.000010244 * hhh ^ 4
-            car4 = 178.29 - 1.126 * hhh - 0.019487 * hhh ^ 2 - 0.00072961 * hhh ^ 3 - 0.000018604 * hhh ^ 4
-            hor0 = 1.5209 - 0.014448 * hhh - 0.00010058 * hhh ^ 2 - 0.0000027739 * hhh ^ 3 + 0.000000010812 * hhh ^ 4
-            hor1 = 1.3102 - 0.014952 * hhh - 0.00012121 * hhh ^ 2 - 0.0000023691 * hhh ^ 3 + 0.000000027316 * hhh ^ 4
-            hor2 = 1.1291 - 0.015899 * hhh - 0.00014749 * hhh ^ 2 - 0.00000038234 * hhh ^ 3 + 0.000000085933 * hhh ^ 4
-            hor3 = 0.97827 - 0.015565 * hhh - 0.00016495 * hhh ^ 2 - 0.0000031471 * hhh ^ 3 + 0.000000039837 * hhh ^ 4
-            hor4 = 0.85082 - 0.015597 * hhh - 0.00016076 * hhh ^ 2 - 0.0000051451 * hhh ^ 3 - 0.000000097885 * hhh ^ 4
-            ver0 = 1.1788 - 0.012931 * hhh - 0.000068045 * hhh ^ 2 - 0.00000068571 * hhh ^ 3 - 0.000000036423 * hhh ^ 4
-            ver1 = 1.0208 - 0.013029 * hhh - 0.000077584 * hhh ^ 2 - 0.0000017954 * hhh ^ 3 - 0.000000057479 * hhh ^ 4
-            ver2 = 0.88742 - 0.013235 * hhh - 0.00009708 * hhh ^ 2 - 0.0000026389 * hhh ^ 3 - 0.000000074551 * hhh ^ 4
-            ver3 = 0.77317 - 0.013468 * hhh - 0.00010143 * hhh ^ 2 - 0.0000031942 * hhh ^ 3 - 0.00000011211 * hhh ^ 4
-            ver4 = 0.67843 - 0.013347 * hhh - 0.0001227 * hhh ^ 2 - 0.0000054693 * hhh ^ 3 - 0.00000016105 * hhh ^ 4
+            effectiveHeight = heightDiff
+            car0 = 229.93 - 0.67887 * effectiveHeight - 0.0072656 * effectiveHeight ^ 2 - 0.0001149 * effectiveHeight ^ 3 - 0.0000016504 * effectiveHeight ^ 4
+            car1 = 216.52 - 0.78805 * effectiveHeight - 0.009539 * effectiveHeight ^ 2 - 0.00018235 * effectiveHeight ^ 3 - 0.0000030728 * effectiveHeight ^ 4
+            car2 = 203.39 - 0.90096 * effectiveHeight - 0.01229 * effectiveHeight ^ 2 - 0.00028879 * effectiveHeight ^ 3 - 0.0000056569 * effectiveHeight ^ 4
+            car3 = 190.63 - 1.015 * effectiveHeight - 0.015614 * effectiveHeight ^ 2 - 0.00045746 * effectiveHeight ^ 3 - 0.000010244 * effectiveHeight ^ 4
+            car4 = 178.29 - 1.126 * effectiveHeight - 0.019487 * effectiveHeight ^ 2 - 0.00072961 * effectiveHeight ^ 3 - 0.000018604 * effectiveHeight ^ 4
+            hor0 = 1.5209 - 0.014448 * effectiveHeight - 0.00010058 * effectiveHeight ^ 2 - 0.0000027739 * effectiveHeight ^ 3 + 0.000000010812 * effectiveHeight ^ 4
+            hor1 = 1.3102 - 0.014952 * effectiveHeight - 0.00012121 * effectiveHeight ^ 2 - 0.0000023691 * effectiveHeight ^ 3 + 0.000000027316 * effectiveHeight ^ 4
+            hor2 = 1.1291 - 0.015899 * effectiveHeight - 0.00014749 * effectiveHeight ^ 2 - 0.00000038234 * effectiveHeight ^ 3 + 0.000000085933 * effectiveHeight ^ 4
+            hor3 = 0.97827 - 0.015565 * effectiveHeight - 0.00016495 * effectiveHeight ^ 2 - 0.0000031471 * effectiveHeight ^ 3 + 0.000000039837 * effectiveHeight ^ 4
+            hor4 = 0.85082 - 0.015597 * effectiveHeight - 0.00016076 * effectiveHeight ^ 2 - 0.0000051451 * effectiveHeight ^ 3 - 0.000000097885 * effectiveHeight ^ 4
+            ver0 = 1.1788 - 0.012931 * effectiveHeight - 0.000068045 * effectiveHeight ^ 2 - 0.00000068571 * effectiveHeight ^ 3 - 0.000000036423 * effectiveHeight ^ 4
+            ver1 = 1.0208 - 0.013029 * effectiveHeight - 0.000077584 * effectiveHeight ^ 2 - 0.0000017954 * effectiveHeight ^ 3 - 0.000000057479 * effectiveHeight ^ 4
+            ver2 = 0.88742 - 0.013235 * effectiveHeight - 0.00009708 * effectiveHeight ^ 2 - 0.0000026389 * effectiveHeight ^ 3 - 0.000000074551 * effectiveHeight ^ 4
+            ver3 = 0.77317 - 0.013468 * effectiveHeight - 0.00010143 * effectiveHeight ^ 2 - 0.0000031942 * effectiveHeight ^ 3 - 0.00000011211 * effectiveHeight ^ 4
+            ver4 = 0.67843 - 0.013347 * effectiveHeight - 0.0001227 * effectiveHeight ^ 2 - 0.0000054693 * effectiveHeight ^ 3 - 0.00000016105 * effectiveHeight ^ 4
 
             carStep0 = (car0 - car1) / 5
             carStep1 = (car1 - car2) / 5
@@ -1094,19 +1094,19 @@ Partial Public Class Form1
         If RadioButton7.Checked = True Then
             ' This club has only three anchors: hor, ver and car at 100, 90 and 80 %. The
             ' odd-numbered anchors are never set here.
-            hhh = hhh0
+            effectiveHeight = heightDiff
 
-            hor0 = 1.661 - 0.015287 * hhh - 0.000080128 * hhh ^ 2 + 0.00000084985 * hhh ^ 3
-            hor2 = 1.2289 - 0.015875 * hhh - 0.00014569 * hhh ^ 2 - 0.0000013962 * hhh ^ 3
-            hor4 = 0.91762 - 0.017633 * hhh - 0.00015106 * hhh ^ 2 + 0.000003025 * hhh ^ 3
+            hor0 = 1.661 - 0.015287 * effectiveHeight - 0.000080128 * effectiveHeight ^ 2 + 0.00000084985 * effectiveHeight ^ 3
+            hor2 = 1.2289 - 0.015875 * effectiveHeight - 0.00014569 * effectiveHeight ^ 2 - 0.0000013962 * effectiveHeight ^ 3
+            hor4 = 0.91762 - 0.017633 * effectiveHeight - 0.00015106 * effectiveHeight ^ 2 + 0.000003025 * effectiveHeight ^ 3
 
-            ver0 = 1.2864 - 0.012469 * hhh - 0.000079764 * hhh ^ 2 - 0.0000018515 * hhh ^ 3
-            ver2 = 0.96745 - 0.013561 * hhh - 0.000099432 * hhh ^ 2 - 0.0000011837 * hhh ^ 3
-            ver4 = 0.73846 - 0.013506 * hhh - 0.00015016 * hhh ^ 2 - 0.000002762 * hhh ^ 3
+            ver0 = 1.2864 - 0.012469 * effectiveHeight - 0.000079764 * effectiveHeight ^ 2 - 0.0000018515 * effectiveHeight ^ 3
+            ver2 = 0.96745 - 0.013561 * effectiveHeight - 0.000099432 * effectiveHeight ^ 2 - 0.0000011837 * effectiveHeight ^ 3
+            ver4 = 0.73846 - 0.013506 * effectiveHeight - 0.00015016 * effectiveHeight ^ 2 - 0.000002762 * effectiveHeight ^ 3
 
-            car0 = 198.05 - 0.5799 * hhh - 0.006128 * hhh ^ 2 - 0.000074755 * hhh ^ 3
-            car2 = 173.75 - 0.77434 * hhh - 0.011065 * hhh ^ 2 - 0.00018144 * hhh ^ 3
-            car4 = 150.75 - 0.9905 * hhh - 0.017546 * hhh ^ 2 - 0.00030369 * hhh ^ 3
+            car0 = 198.05 - 0.5799 * effectiveHeight - 0.006128 * effectiveHeight ^ 2 - 0.000074755 * effectiveHeight ^ 3
+            car2 = 173.75 - 0.77434 * effectiveHeight - 0.011065 * effectiveHeight ^ 2 - 0.00018144 * effectiveHeight ^ 3
+            car4 = 150.75 - 0.9905 * effectiveHeight - 0.017546 * effectiveHeight ^ 2 - 0.00030369 * effectiveHeight ^ 3
 
             ' The steps are per 1 % across 10 % bands, because anchor 0 is 100 % and anchor 2 is
             ' 90 %.
@@ -1233,13 +1233,13 @@ Partial Public Class Form1
         If RadioButton4.Checked = True Then
             ' This club uses the drop table, but not the loft scaling or the index-based sideways
             ' reduction.
-            hhh = hhh0
-            ' Fall terms at 100..80 %. At hhh = 0 fall0 is 0.72668.
-            fall0 = 0.72668 + 0.0004808 * hhh + 0.000017655 * hhh ^ 2 + 0.000001011 * hhh ^ 3 + 0.00000011197 * hhh ^ 4 + 0.0000000037335 * hhh ^ 5
-            fall1 = 0.72455 + 0.0005886 * hhh + 0.000065109 * hhh ^ 2 + 0.0000071969 * hhh ^ 3 + 0.00000020554 * hhh ^ 4
-            fall2 = 0.72173 + 0.0013666 * hhh + 0.000050946 * hhh ^ 2 + 0.000010096 * hhh ^ 3 + 0.0000010904 * hhh ^ 4 + 0.000000032107 * hhh ^ 5
-            fall3 = 0.716 + 0.0013215 * hhh + 0.00012519 * hhh ^ 2 + 0.000033345 * hhh ^ 3 + 0.0000027452 * hhh ^ 4 + 0.000000067608 * hhh ^ 5
-            fall4 = 0.70619 + 0.0039835 * hhh + 0.00050564 * hhh ^ 2 + 0.000027296 * hhh ^ 3 + 0.00000044389 * hhh ^ 4
+            effectiveHeight = heightDiff
+            ' Fall terms at 100..80 %. At effectiveHeight = 0 fall0 is 0.72668.
+            fall0 = 0.72668 + 0.0004808 * effectiveHeight + 0.000017655 * effectiveHeight ^ 2 + 0.000001011 * effectiveHeight ^ 3 + 0.00000011197 * effectiveHeight ^ 4 + 0.0000000037335 * effectiveHeight ^ 5
+            fall1 = 0.72455 + 0.0005886 * effectiveHeight + 0.000065109 * effectiveHeight ^ 2 + 0.0000071969 * effectiveHeight ^ 3 + 0.00000020554 * effectiveHeight ^ 4
+            fall2 = 0.72173 + 0.0013666 * effectiveHeight + 0.000050946 * effectiveHeight ^ 2 + 0.000010096 * effectiveHeight ^ 3 + 0.0000010904 * effectiveHeight ^ 4 + 0.000000032107 * effectiveHeight ^ 5
+            fall3 = 0.716 + 0.0013215 * effectiveHeight + 0.00012519 * effectiveHeight ^ 2 + 0.000033345 * effectiveHeight ^ 3 + 0.0000027452 * effectiveHeight ^ 4 + 0.000000067608 * effectiveHeight ^ 5
+            fall4 = 0.70619 + 0.0039835 * effectiveHeight + 0.00050564 * effectiveHeight ^ 2 + 0.000027296 * effectiveHeight ^ 3 + 0.00000044389 * effectiveHeight ^ 4
 
             ' The same multiplier table as the first club: 0, 5, 10 or 15 by ComboBox1 index, plus
             ' 2 when CheckBox2 is checked.
@@ -1293,21 +1293,21 @@ Partial Public Class Form1
                 drop4 = fall4 * 17
             End If
             ' Each carry anchor subtracts the drop for its own power.
-            car0 = 218.08 - drop0 - 0.82139 * hhh - 0.01147 * hhh ^ 2 - 0.00026554 * hhh ^ 3 - 0.0000047394 * hhh ^ 4
-            car1 = 201.77 - drop1 - 1.022 * hhh - 0.015917 * hhh ^ 2 - 0.00043883 * hhh ^ 3 - 0.000019914 * hhh ^ 4 - 0.00000044422 * hhh ^ 5
-            car2 = 185.79 - drop2 - 1.2623 * hhh - 0.026925 * hhh ^ 2 - 0.00054655 * hhh ^ 3 + 0.0000053013 * hhh ^ 4 - 0.0000015937 * hhh ^ 5 - 0.00000019034 * hhh ^ 6 - 0.0000000046195 * hhh ^ 7
-            car3 = 170.3 - drop3 - 1.5064 * hhh - 0.042076 * hhh ^ 2 - 0.0015576 * hhh ^ 3 + 0.000057262 * hhh ^ 4 + 0.0000046843 * hhh ^ 5 - 0.00000061543 * hhh ^ 6 - 0.000000054051 * hhh ^ 7 - 0.0000000011081 * hhh ^ 8
-            car4 = 155.49 - drop4 - 1.7597 * hhh - 0.059236 * hhh ^ 2 - 0.0038454 * hhh ^ 3 + 0.000071238 * hhh ^ 4 + 0.000033116 * hhh ^ 5 - 0.0000002684 * hhh ^ 6 - 0.00000027793 * hhh ^ 7 - 0.000000015346 * hhh ^ 8 - 0.00000000025518 * hhh ^ 9
-            hor0 = 1.3386 - 0.016286 * hhh - 0.000050325 * hhh ^ 2 - 0.00000027409 * hhh ^ 3 - 0.0000007755 * hhh ^ 4 - 0.000000024469 * hhh ^ 5 + 0.0000000018019 * hhh ^ 6 + 0.000000000068808 * hhh ^ 7
-            hor1 = 1.0975 - 0.017038 * hhh - 0.000037918 * hhh ^ 2 - 0.0000016597 * hhh ^ 3 - 0.0000013196 * hhh ^ 4 - 0.000000039903 * hhh ^ 5 + 0.0000000028252 * hhh ^ 6 + 0.00000000010723 * hhh ^ 7
-            hor2 = 0.90137 - 0.017357 * hhh - 0.0002059 * hhh ^ 2 - 0.000011738 * hhh ^ 3 - 0.00000034999 * hhh ^ 4
-            hor3 = 0.73744 - 0.018297 * hhh - 0.00017565 * hhh ^ 2 - 0.000010958 * hhh ^ 3 - 0.0000011457 * hhh ^ 4 - 0.000000033003 * hhh ^ 5
-            hor4 = 0.60407 - 0.019174 * hhh - 0.00010114 * hhh ^ 2 + 0.0000024249 * hhh ^ 3 - 0.0000023905 * hhh ^ 4 - 0.00000020871 * hhh ^ 5 - 0.0000000046897 * hhh ^ 6
-            ver0 = 1.0375 - 0.013763 * hhh - 0.00010962 * hhh ^ 2 - 0.0000030277 * hhh ^ 3 - 0.000000079712 * hhh ^ 4
-            ver1 = 0.86119 - 0.014577 * hhh - 0.00017374 * hhh ^ 2 - 0.000004645 * hhh ^ 3 - 0.000000067703 * hhh ^ 4
-            ver2 = 0.71182 - 0.015403 * hhh - 0.0001577 * hhh ^ 2 - 0.00000080255 * hhh ^ 3 - 0.00000031968 * hhh ^ 4 - 0.000000034148 * hhh ^ 5 - 0.00000000082523 * hhh ^ 6
-            ver3 = 0.59166 - 0.015863 * hhh - 0.00027797 * hhh ^ 2 - 0.0000068278 * hhh ^ 3 + 0.0000010036 * hhh ^ 4 + 0.00000003606 * hhh ^ 5 - 0.0000000075019 * hhh ^ 6 - 0.00000000053228 * hhh ^ 7 - 0.0000000000097251 * hhh ^ 8
-            ver4 = 0.49326 - 0.016151 * hhh - 0.0003928 * hhh ^ 2 - 0.0000075076 * hhh ^ 3 + 0.000003148 * hhh ^ 4 + 0.000000059012 * hhh ^ 5 - 0.000000030153 * hhh ^ 6 - 0.0000000020616 * hhh ^ 7 - 0.000000000038664 * hhh ^ 8
+            car0 = 218.08 - drop0 - 0.82139 * effectiveHeight - 0.01147 * effectiveHeight ^ 2 - 0.00026554 * effectiveHeight ^ 3 - 0.0000047394 * effectiveHeight ^ 4
+            car1 = 201.77 - drop1 - 1.022 * effectiveHeight - 0.015917 * effectiveHeight ^ 2 - 0.00043883 * effectiveHeight ^ 3 - 0.000019914 * effectiveHeight ^ 4 - 0.00000044422 * effectiveHeight ^ 5
+            car2 = 185.79 - drop2 - 1.2623 * effectiveHeight - 0.026925 * effectiveHeight ^ 2 - 0.00054655 * effectiveHeight ^ 3 + 0.0000053013 * effectiveHeight ^ 4 - 0.0000015937 * effectiveHeight ^ 5 - 0.00000019034 * effectiveHeight ^ 6 - 0.0000000046195 * effectiveHeight ^ 7
+            car3 = 170.3 - drop3 - 1.5064 * effectiveHeight - 0.042076 * effectiveHeight ^ 2 - 0.0015576 * effectiveHeight ^ 3 + 0.000057262 * effectiveHeight ^ 4 + 0.0000046843 * effectiveHeight ^ 5 - 0.00000061543 * effectiveHeight ^ 6 - 0.000000054051 * effectiveHeight ^ 7 - 0.0000000011081 * effectiveHeight ^ 8
+            car4 = 155.49 - drop4 - 1.7597 * effectiveHeight - 0.059236 * effectiveHeight ^ 2 - 0.0038454 * effectiveHeight ^ 3 + 0.000071238 * effectiveHeight ^ 4 + 0.000033116 * effectiveHeight ^ 5 - 0.0000002684 * effectiveHeight ^ 6 - 0.00000027793 * effectiveHeight ^ 7 - 0.000000015346 * effectiveHeight ^ 8 - 0.00000000025518 * effectiveHeight ^ 9
+            hor0 = 1.3386 - 0.016286 * effectiveHeight - 0.000050325 * effectiveHeight ^ 2 - 0.00000027409 * effectiveHeight ^ 3 - 0.0000007755 * effectiveHeight ^ 4 - 0.000000024469 * effectiveHeight ^ 5 + 0.0000000018019 * effectiveHeight ^ 6 + 0.000000000068808 * effectiveHeight ^ 7
+            hor1 = 1.0975 - 0.017038 * effectiveHeight - 0.000037918 * effectiveHeight ^ 2 - 0.0000016597 * effectiveHeight ^ 3 - 0.0000013196 * effectiveHeight ^ 4 - 0.000000039903 * effectiveHeight ^ 5 + 0.0000000028252 * effectiveHeight ^ 6 + 0.00000000010723 * effectiveHeight ^ 7
+            hor2 = 0.90137 - 0.017357 * effectiveHeight - 0.0002059 * effectiveHeight ^ 2 - 0.000011738 * effectiveHeight ^ 3 - 0.00000034999 * effectiveHeight ^ 4
+            hor3 = 0.73744 - 0.018297 * effectiveHeight - 0.00017565 * effectiveHeight ^ 2 - 0.000010958 * effectiveHeight ^ 3 - 0.0000011457 * effectiveHeight ^ 4 - 0.000000033003 * effectiveHeight ^ 5
+            hor4 = 0.60407 - 0.019174 * effectiveHeight - 0.00010114 * effectiveHeight ^ 2 + 0.0000024249 * effectiveHeight ^ 3 - 0.0000023905 * effectiveHeight ^ 4 - 0.00000020871 * effectiveHeight ^ 5 - 0.0000000046897 * effectiveHeight ^ 6
+            ver0 = 1.0375 - 0.013763 * effectiveHeight - 0.00010962 * effectiveHeight ^ 2 - 0.0000030277 * effectiveHeight ^ 3 - 0.000000079712 * effectiveHeight ^ 4
+            ver1 = 0.86119 - 0.014577 * effectiveHeight - 0.00017374 * effectiveHeight ^ 2 - 0.000004645 * effectiveHeight ^ 3 - 0.000000067703 * effectiveHeight ^ 4
+            ver2 = 0.71182 - 0.015403 * effectiveHeight - 0.0001577 * effectiveHeight ^ 2 - 0.00000080255 * effectiveHeight ^ 3 - 0.00000031968 * effectiveHeight ^ 4 - 0.000000034148 * effectiveHeight ^ 5 - 0.00000000082523 * effectiveHeight ^ 6
+            ver3 = 0.59166 - 0.015863 * effectiveHeight - 0.00027797 * effectiveHeight ^ 2 - 0.0000068278 * effectiveHeight ^ 3 + 0.0000010036 * effectiveHeight ^ 4 + 0.00000003606 * effectiveHeight ^ 5 - 0.0000000075019 * effectiveHeight ^ 6 - 0.00000000053228 * effectiveHeight ^ 7 - 0.0000000000097251 * effectiveHeight ^ 8
+            ver4 = 0.49326 - 0.016151 * effectiveHeight - 0.0003928 * effectiveHeight ^ 2 - 0.0000075076 * effectiveHeight ^ 3 + 0.000003148 * effectiveHeight ^ 4 + 0.000000059012 * effectiveHeight ^ 5 - 0.000000030153 * effectiveHeight ^ 6 - 0.0000000020616 * effectiveHeight ^ 7 - 0.000000000038664 * effectiveHeight ^ 8
 
 
             carStep0 = (car0 - car1) / 5
@@ -1464,27 +1464,27 @@ Partial Public Class Form1
         If RadioButton15.Checked = True Then
             ' This club works on a 0..60 % scale. car0 is at 60 %, car1 at 50 %, and so on down to
             ' car5 at 10 %.
-            hhh = hhh0
-            car0 = 60.636 - 1.2105 * hhh - 0.03125 * hhh ^ 2
-            car1 = 52.474 - 1.2595 * hhh - 0.038036 * hhh ^ 2
-            car2 = 43.688 - 1.3205 * hhh - 0.049464 * hhh ^ 2
-            car3 = 34.181 - 1.411 * hhh - 0.071429 * hhh ^ 2
-            car4 = 23.735 - 1.4417 * hhh - 0.073125 * hhh ^ 2
-            car5 = 12.44 - 1.3475 * hhh - 0.07125 * hhh ^ 2
+            effectiveHeight = heightDiff
+            car0 = 60.636 - 1.2105 * effectiveHeight - 0.03125 * effectiveHeight ^ 2
+            car1 = 52.474 - 1.2595 * effectiveHeight - 0.038036 * effectiveHeight ^ 2
+            car2 = 43.688 - 1.3205 * effectiveHeight - 0.049464 * effectiveHeight ^ 2
+            car3 = 34.181 - 1.411 * effectiveHeight - 0.071429 * effectiveHeight ^ 2
+            car4 = 23.735 - 1.4417 * effectiveHeight - 0.073125 * effectiveHeight ^ 2
+            car5 = 12.44 - 1.3475 * effectiveHeight - 0.07125 * effectiveHeight ^ 2
 
-            hor0 = 0.56 - 0.025 * hhh + 0.0000000010644 * hhh ^ 2
-            hor1 = 0.48486 - 0.025 * hhh - 0.00035714 * hhh ^ 2
-            hor2 = 0.40571 - 0.026 * hhh - 0.00071429 * hhh ^ 2
-            hor3 = 0.31914 - 0.0265 * hhh - 0.00089286 * hhh ^ 2
-            hor4 = 0.2185 - 0.02775 * hhh - 0.000625 * hhh ^ 2
-            hor5 = 0.12 - 0.0175 * hhh + 0.00125 * hhh ^ 2
+            hor0 = 0.56 - 0.025 * effectiveHeight + 0.0000000010644 * effectiveHeight ^ 2
+            hor1 = 0.48486 - 0.025 * effectiveHeight - 0.00035714 * effectiveHeight ^ 2
+            hor2 = 0.40571 - 0.026 * effectiveHeight - 0.00071429 * effectiveHeight ^ 2
+            hor3 = 0.31914 - 0.0265 * effectiveHeight - 0.00089286 * effectiveHeight ^ 2
+            hor4 = 0.2185 - 0.02775 * effectiveHeight - 0.000625 * effectiveHeight ^ 2
+            hor5 = 0.12 - 0.0175 * effectiveHeight + 0.00125 * effectiveHeight ^ 2
 
-            ver0 = 0.51343 - 0.0225 * hhh - 0.00017857 * hhh ^ 2
-            ver1 = 0.44743 - 0.0235 * hhh - 0.00017857 * hhh ^ 2
-            ver2 = 0.37829 - 0.0245 * hhh - 0.00053571 * hhh ^ 2
-            ver3 = 0.30171 - 0.025 * hhh - 0.00071429 * hhh ^ 2
-            ver4 = 0.21 - 0.025 * hhh + 0.0000000018626 * hhh ^ 2
-            ver5 = 0.11 - 0.025 * hhh
+            ver0 = 0.51343 - 0.0225 * effectiveHeight - 0.00017857 * effectiveHeight ^ 2
+            ver1 = 0.44743 - 0.0235 * effectiveHeight - 0.00017857 * effectiveHeight ^ 2
+            ver2 = 0.37829 - 0.0245 * effectiveHeight - 0.00053571 * effectiveHeight ^ 2
+            ver3 = 0.30171 - 0.025 * effectiveHeight - 0.00071429 * effectiveHeight ^ 2
+            ver4 = 0.21 - 0.025 * effectiveHeight + 0.0000000018626 * effectiveHeight ^ 2
+            ver5 = 0.11 - 0.025 * effectiveHeight
 
             ' The steps are per 1 % across 10 % bands.
             carStep0 = (car0 - car1) / 10
@@ -1492,7 +1492,7 @@ Partial Public Class Form1
             carStep2 = (car2 - car3) / 10
             carStep3 = (car3 - car4) / 10
             carStep4 = (car4 - car5) / 10
-            ' The last band runs from 0 % at distance 0 up to car5 at 10 %. Example: hhh = 0 gives
+            ' The last band runs from 0 % at distance 0 up to car5 at 10 %. Example: effectiveHeight = 0 gives
             ' carStep5 = 1.244.
             carStep5 = car5 / 10
 
@@ -1525,7 +1525,7 @@ Partial Public Class Form1
                 Case Is >= car5
                     power = (((dist - car5) / carStep4) + 10)
                 Case Is < car5
-                    ' Below car5 the power is proportional to distance. Example: dist 6.22 at hhh
+                    ' Below car5 the power is proportional to distance. Example: dist 6.22 at effectiveHeight
                     ' = 0 gives 5 %.
                     power = dist / carStep5
             End Select

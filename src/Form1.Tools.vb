@@ -20,7 +20,7 @@ Partial Public Class Form1
         RegisterHotKey(hWnd, id, modifiers, key)
     End Sub
 
-    Public dirpref, dist, hhh0, hhh As Single
+    Public dirpref, dist, heightDiff, effectiveHeight As Single
     Public wind, dir, slope, windV, windH As Single
     Public club As String
 
@@ -42,29 +42,29 @@ Partial Public Class Form1
 
     Private Sub MarkClubRanges(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox3.Validated, TextBox4.Validated
         Dim xr100, xr95, xr90, xr85, xr80, xr75, xr70, xr65, xls100, xls95, xls90, xros, xm3, xm31, xm32, xm33, xm34, xm35, xl4, xl41, xl42, xls, xm1, xm2, xl1, xl2, xlw2, xlw, xs0 As Single
-        ' Work on a copy so the stored elevation in hhh0 is left unclamped.
-        hhh = hhh0
+        ' Work on a copy so the stored elevation in heightDiff is left unclamped.
+        effectiveHeight = heightDiff
         ' Every curve below is only evaluated for elevations from -22 to 16. Some curves use
         ' powers up to the ninth, so outside this range those terms would dominate, for example 16
         ' ^ 9 is about 6.9e10.
-        Select Case hhh
+        Select Case effectiveHeight
             Case Is < -22
-                hhh = -22
+                effectiveHeight = -22
             Case Is > 16
-                hhh = 16
+                effectiveHeight = 16
         End Select
         ' Each button turns White when dist lies between an upper curve and a lower curve for the
-        ' current elevation, for example xr80 at hhh = 10 is about 255.05.
-        xr80 = 264 - 0.78029 * hhh - 0.0094205 * hhh ^ 2 - 0.00017637 * hhh ^ 3 - 0.0000027876 * hhh ^ 4
-        xr85 = 220 - 1.53 * hhh - 0.038978 * hhh ^ 2 - 0.0019348 * hhh ^ 3 + 0.000028856 * hhh ^ 4 + 0.0000086934 * hhh ^ 5 - 0.00000019397 * hhh ^ 6 - 0.000000041948 * hhh ^ 7 - 0.0000000010193 * hhh ^ 8
-        xr90 = 247.86 - 0.71408 * hhh - 0.0079515 * hhh ^ 2 - 0.00013481 * hhh ^ 3 - 0.0000020375 * hhh ^ 4
-        xr95 = 190.97 - 1.2896 * hhh - 0.020888 * hhh ^ 2 - 0.00066856 * hhh ^ 3 - 0.00004649 * hhh ^ 4 - 0.0000013196 * hhh ^ 5
-        xr100 = 229.93 - 0.67887 * hhh - 0.0072656 * hhh ^ 2 - 0.0001149 * hhh ^ 3 - 0.0000016504 * hhh ^ 4
-        xr75 = 178.29 - 1.126 * hhh - 0.019487 * hhh ^ 2 - 0.00072961 * hhh ^ 3 - 0.000018604 * hhh ^ 4
-        xr70 = 198.05 - 0.5799 * hhh - 0.006128 * hhh ^ 2 - 0.000074755 * hhh ^ 3
-        xr65 = 150.75 - 0.9905 * hhh - 0.017546 * hhh ^ 2 - 0.00030369 * hhh ^ 3
+        ' current elevation, for example xr80 at effectiveHeight = 10 is about 255.05.
+        xr80 = 264 - 0.78029 * effectiveHeight - 0.0094205 * effectiveHeight ^ 2 - 0.00017637 * effectiveHeight ^ 3 - 0.0000027876 * effectiveHeight ^ 4
+        xr85 = 220 - 1.53 * effectiveHeight - 0.038978 * effectiveHeight ^ 2 - 0.0019348 * effectiveHeight ^ 3 + 0.000028856 * effectiveHeight ^ 4 + 0.0000086934 * effectiveHeight ^ 5 - 0.00000019397 * effectiveHeight ^ 6 - 0.000000041948 * effectiveHeight ^ 7 - 0.0000000010193 * effectiveHeight ^ 8
+        xr90 = 247.86 - 0.71408 * effectiveHeight - 0.0079515 * effectiveHeight ^ 2 - 0.00013481 * effectiveHeight ^ 3 - 0.0000020375 * effectiveHeight ^ 4
+        xr95 = 190.97 - 1.2896 * effectiveHeight - 0.020888 * effectiveHeight ^ 2 - 0.00066856 * effectiveHeight ^ 3 - 0.00004649 * effectiveHeight ^ 4 - 0.0000013196 * effectiveHeight ^ 5
+        xr100 = 229.93 - 0.67887 * effectiveHeight - 0.0072656 * effectiveHeight ^ 2 - 0.0001149 * effectiveHeight ^ 3 - 0.0000016504 * effectiveHeight ^ 4
+        xr75 = 178.29 - 1.126 * effectiveHeight - 0.019487 * effectiveHeight ^ 2 - 0.00072961 * effectiveHeight ^ 3 - 0.000018604 * effectiveHeight ^ 4
+        xr70 = 198.05 - 0.5799 * effectiveHeight - 0.006128 * effectiveHeight ^ 2 - 0.000074755 * effectiveHeight ^ 3
+        xr65 = 150.75 - 0.9905 * effectiveHeight - 0.017546 * effectiveHeight ^ 2 - 0.00030369 * effectiveHeight ^ 3
 
-        ' Both bounds are inclusive. At hhh = 0 this window is 220 to 264. At an elevation where
+        ' Both bounds are inclusive. At effectiveHeight = 0 this window is 220 to 264. At an elevation where
         ' the lower curve exceeds the upper one, the button stays SlateGray.
         If dist <= xr80 And dist >= xr85 Then
             RadioButton1.BackColor = Color.White
@@ -90,13 +90,13 @@ Partial Public Class Form1
             RadioButton7.BackColor = Color.SlateGray
         End If
 
-        ' These curves are quadratic. At hhh = 0 the RadioButton2 window is 223.74 to 261.65.
-        xls90 = 261.65 - 1.931 * hhh - 0.01779 * hhh ^ 2
-        xls95 = 223.74 - 1.705 * hhh - 0.012196 * hhh ^ 2
-        xls100 = 237.66 - 2.3629 * hhh - 0.019333 * hhh ^ 2
-        xros = 205.16 - 1.9935 * hhh - 0.013524 * hhh ^ 2
-        xm1 = 214.47 - 2.7982 * hhh - 0.020395 * hhh ^ 2
-        xm2 = 186.31 - 2.3048 * hhh - 0.012894 * hhh ^ 2
+        ' These curves are quadratic. At effectiveHeight = 0 the RadioButton2 window is 223.74 to 261.65.
+        xls90 = 261.65 - 1.931 * effectiveHeight - 0.01779 * effectiveHeight ^ 2
+        xls95 = 223.74 - 1.705 * effectiveHeight - 0.012196 * effectiveHeight ^ 2
+        xls100 = 237.66 - 2.3629 * effectiveHeight - 0.019333 * effectiveHeight ^ 2
+        xros = 205.16 - 1.9935 * effectiveHeight - 0.013524 * effectiveHeight ^ 2
+        xm1 = 214.47 - 2.7982 * effectiveHeight - 0.020395 * effectiveHeight ^ 2
+        xm2 = 186.31 - 2.3048 * effectiveHeight - 0.012894 * effectiveHeight ^ 2
 
         If dist <= xls90 And dist >= xls95 Then
             RadioButton2.BackColor = Color.White
@@ -116,19 +116,19 @@ Partial Public Class Form1
             RadioButton9.BackColor = Color.SlateGray
         End If
 
-        ' At hhh = 0 the RadioButton3 window is 168 to 235.
-        xl4 = 235 - 0.62726 * hhh - 0.018142 * hhh ^ 2 - 0.001627 * hhh ^ 3 - 0.000047765 * hhh ^ 4
-        xl41 = 168 - 1.4625 * hhh - 0.04161 * hhh ^ 2 - 0.0027328 * hhh ^ 3 - 0.000044003 * hhh ^ 4
-        xm3 = 218.71 - 0.77744 * hhh - 0.021593 * hhh ^ 2 - 0.0015758 * hhh ^ 3
-        xm31 = 157.8 - 1.1115 * hhh - 0.033615 * hhh ^ 2 - 0.0024365 * hhh ^ 3
-        xm32 = 195.9 - 0.81434 * hhh - 0.023377 * hhh ^ 2 - 0.0013377 * hhh ^ 3
-        xm33 = 145.7 - 1.1127 * hhh - 0.035704 * hhh ^ 2 - 0.0024947 * hhh ^ 3
-        xm34 = 166.16 - 0.72103 * hhh - 0.0086471 * hhh ^ 2
-        xm35 = 121.15 - 1.5707 * hhh - 0.032664 * hhh ^ 2
-        xl1 = 130.69 - 0.39543 * hhh - 0.0036595 * hhh ^ 2
-        xl42 = 98.901 - 0.74322 * hhh - 0.010584 * hhh ^ 2
-        xl2 = 101.67 - 0.44026 * hhh - 0.004779 * hhh ^ 2
-        xlw2 = 79.247 - 0.6367 * hhh - 0.0087375 * hhh ^ 2
+        ' At effectiveHeight = 0 the RadioButton3 window is 168 to 235.
+        xl4 = 235 - 0.62726 * effectiveHeight - 0.018142 * effectiveHeight ^ 2 - 0.001627 * effectiveHeight ^ 3 - 0.000047765 * effectiveHeight ^ 4
+        xl41 = 168 - 1.4625 * effectiveHeight - 0.04161 * effectiveHeight ^ 2 - 0.0027328 * effectiveHeight ^ 3 - 0.000044003 * effectiveHeight ^ 4
+        xm3 = 218.71 - 0.77744 * effectiveHeight - 0.021593 * effectiveHeight ^ 2 - 0.0015758 * effectiveHeight ^ 3
+        xm31 = 157.8 - 1.1115 * effectiveHeight - 0.033615 * effectiveHeight ^ 2 - 0.0024365 * effectiveHeight ^ 3
+        xm32 = 195.9 - 0.81434 * effectiveHeight - 0.023377 * effectiveHeight ^ 2 - 0.0013377 * effectiveHeight ^ 3
+        xm33 = 145.7 - 1.1127 * effectiveHeight - 0.035704 * effectiveHeight ^ 2 - 0.0024947 * effectiveHeight ^ 3
+        xm34 = 166.16 - 0.72103 * effectiveHeight - 0.0086471 * effectiveHeight ^ 2
+        xm35 = 121.15 - 1.5707 * effectiveHeight - 0.032664 * effectiveHeight ^ 2
+        xl1 = 130.69 - 0.39543 * effectiveHeight - 0.0036595 * effectiveHeight ^ 2
+        xl42 = 98.901 - 0.74322 * effectiveHeight - 0.010584 * effectiveHeight ^ 2
+        xl2 = 101.67 - 0.44026 * effectiveHeight - 0.004779 * effectiveHeight ^ 2
+        xlw2 = 79.247 - 0.6367 * effectiveHeight - 0.0087375 * effectiveHeight ^ 2
 
         If dist <= xl4 And dist >= xl41 Then
             RadioButton3.BackColor = Color.White
@@ -167,9 +167,9 @@ Partial Public Class Form1
         End If
 
         ' xls is a ninth-degree polynomial, which is why the clamp above matters most here.
-        xlw = 218.08 - 0.82139 * hhh - 0.01147 * hhh ^ 2 - 0.00026554 * hhh ^ 3 - 0.0000047394 * hhh ^ 4
-        xls = 155.49 - 1.7597 * hhh - 0.059236 * hhh ^ 2 - 0.0038454 * hhh ^ 3 + 0.000071238 * hhh ^ 4 + 0.000033116 * hhh ^ 5 - 0.0000002684 * hhh ^ 6 - 0.00000027793 * hhh ^ 7 - 0.000000015346 * hhh ^ 8 - 0.00000000025518 * hhh ^ 9
-        xs0 = 119.74 - 0.3918 * hhh - 0.0036625 * hhh ^ 2 - 0.000038912 * hhh ^ 3
+        xlw = 218.08 - 0.82139 * effectiveHeight - 0.01147 * effectiveHeight ^ 2 - 0.00026554 * effectiveHeight ^ 3 - 0.0000047394 * effectiveHeight ^ 4
+        xls = 155.49 - 1.7597 * effectiveHeight - 0.059236 * effectiveHeight ^ 2 - 0.0038454 * effectiveHeight ^ 3 + 0.000071238 * effectiveHeight ^ 4 + 0.000033116 * effectiveHeight ^ 5 - 0.0000002684 * effectiveHeight ^ 6 - 0.00000027793 * effectiveHeight ^ 7 - 0.000000015346 * effectiveHeight ^ 8 - 0.00000000025518 * effectiveHeight ^ 9
+        xs0 = 119.74 - 0.3918 * effectiveHeight - 0.0036625 * effectiveHeight ^ 2 - 0.000038912 * effectiveHeight ^ 3
         If dist <= xlw And dist >= xls Then
             RadioButton4.BackColor = Color.White
         Else
@@ -177,7 +177,7 @@ Partial Public Class Form1
         End If
 
         ' RadioButton15 has only an upper bound, so any distance up to xs0, including zero or
-        ' negative, lights it. At hhh = 0 the bound is 119.74.
+        ' negative, lights it. At effectiveHeight = 0 the bound is 119.74.
         If dist <= xs0 Then
             RadioButton15.BackColor = Color.White
         Else
