@@ -18,27 +18,27 @@ Partial Public Class Form1
         If IsNumeric(TextBox1.Text) = True Then
             wind = CSng(TextBox1.Text)
         Else
-            wind = CSng("0")
+            wind = 0
         End If
         If IsNumeric(TextBox2.Text) = True Then
             dir = CSng(TextBox2.Text)
         Else
-            dir = CSng("0")
+            dir = 0
         End If
         If IsNumeric(TextBox3.Text) = True Then
             dist = CSng(TextBox3.Text)
         Else
-            dist = CSng("0")
+            dist = 0
         End If
         If IsNumeric(TextBox4.Text) = True Then
             heightDiff = CSng(TextBox4.Text)
         Else
-            heightDiff = CSng("0")
+            heightDiff = 0
         End If
         If IsNumeric(TextBox5.Text) = True Then
             slope = CSng(TextBox5.Text)
         Else
-            slope = CSng("0")
+            slope = 0
         End If
         ' A negative distance is treated as 0. The outputs below are then left unchanged by the
         ' wind and distance check at the end of each club block.

@@ -61,16 +61,16 @@ Partial Public Class Form1
         RadioButton1.Checked = True
         ComboBox1.SelectedIndex = 0
         ' A saved index outside the combo's item range throws when assigned.
-        ComboBox2.SelectedIndex = CType(My.Settings.Power, Integer) 'power
-        ComboBox3.SelectedIndex = CType(My.Settings.Size, Integer) 'objectif Size
-        CheckBox4.Checked = CType(My.Settings.Box, Boolean) 'objectif
-        logcount = CType(My.Settings.LogCount, String)
-        sspath = CType(My.Settings.SSpath, String)
+        ComboBox2.SelectedIndex = My.Settings.Power 'power
+        ComboBox3.SelectedIndex = My.Settings.Size 'objectif Size
+        CheckBox4.Checked = My.Settings.Box 'objectif
+        logcount = My.Settings.LogCount
+        sspath = My.Settings.SSpath
         Form4.Opacity = CType(My.Settings.f4op, Single)
         ' Form4.x3 and f4xx start from the same setting, so PageUp and PageDn step from the value
         ' the overlay already uses.
-        Form4.x3 = CType(My.Settings.f4xx, Byte)
-        f4xx = CType(My.Settings.f4xx, Byte)
+        Form4.x3 = My.Settings.f4xx
+        f4xx = My.Settings.f4xx
         Label7.Text = "---%"
         Label11.Text = "---y"
         Label18.Text = "--- bx"
