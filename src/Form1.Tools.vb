@@ -488,39 +488,39 @@ Partial Public Class Form1
         Select Case ComboBox3.SelectedIndex
             Case 0
                 f4xx = 11
-                Form4.x3 = 11
-                My.Settings.f4xx = 11
+                Form4.x3 = f4xx
+                My.Settings.f4xx = f4xx
                 Form4.Refresh()
             Case 1
                 f4xx = 14
-                Form4.x3 = 14
-                My.Settings.f4xx = 14
+                Form4.x3 = f4xx
+                My.Settings.f4xx = f4xx
                 Form4.Refresh()
             Case 2
                 f4xx = 18
-                Form4.x3 = 18
-                My.Settings.f4xx = 18
+                Form4.x3 = f4xx
+                My.Settings.f4xx = f4xx
                 Form4.Refresh()
             Case 3
                 f4xx = 22
-                Form4.x3 = 22
-                My.Settings.f4xx = 22
+                Form4.x3 = f4xx
+                My.Settings.f4xx = f4xx
                 Form4.Refresh()
             Case 4
                 f4xx = 28
-                Form4.x3 = 28
-                My.Settings.f4xx = 28
+                Form4.x3 = f4xx
+                My.Settings.f4xx = f4xx
                 Form4.Refresh()
             Case 5
                 f4xx = 12
-                Form4.x3 = 12
-                My.Settings.f4xx = 12
+                Form4.x3 = f4xx
+                My.Settings.f4xx = f4xx
                 Form4.Refresh()
             Case 6
                 f4xx = 15
 
-                Form4.x3 = 15
-                My.Settings.f4xx = 15
+                Form4.x3 = f4xx
+                My.Settings.f4xx = f4xx
                 Form4.Refresh()
         End Select
         ' The index is saved so the selection can be restored.

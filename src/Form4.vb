@@ -28,32 +28,32 @@ Public Class Form4
         Select Case Form1.ComboBox3.SelectedIndex
             Case 0
                 stepnum = 640
-                PictureBox1.Size = New Size(640, 40)
-                Me.Size = New Size(640, 40)
+                PictureBox1.Size = New Size(stepnum, 40)
+                Me.Size = New Size(stepnum, 40)
             Case 1
                 stepnum = 800
-                PictureBox1.Size = New Size(800, 40)
-                Me.Size = New Size(800, 40)
+                PictureBox1.Size = New Size(stepnum, 40)
+                Me.Size = New Size(stepnum, 40)
             Case 2
                 stepnum = 1024
-                PictureBox1.Size = New Size(1024, 40)
-                Me.Size = New Size(1024, 40)
+                PictureBox1.Size = New Size(stepnum, 40)
+                Me.Size = New Size(stepnum, 40)
             Case 3
                 stepnum = 1280
-                PictureBox1.Size = New Size(1280, 40)
-                Me.Size = New Size(1280, 40)
+                PictureBox1.Size = New Size(stepnum, 40)
+                Me.Size = New Size(stepnum, 40)
             Case 4
                 stepnum = 1600
-                PictureBox1.Size = New Size(1600, 40)
-                Me.Size = New Size(1600, 40)
+                PictureBox1.Size = New Size(stepnum, 40)
+                Me.Size = New Size(stepnum, 40)
             Case 5
                 stepnum = 1024
-                PictureBox1.Size = New Size(1024, 40)
-                Me.Size = New Size(1024, 40)
+                PictureBox1.Size = New Size(stepnum, 40)
+                Me.Size = New Size(stepnum, 40)
             Case 6
                 stepnum = 1280
-                PictureBox1.Size = New Size(1280, 40)
-                Me.Size = New Size(1280, 40)
+                PictureBox1.Size = New Size(stepnum, 40)
+                Me.Size = New Size(stepnum, 40)
         End Select
         ' Converts gap (one unit per ten ticks) to pixels. Math.Round rounds halves to even, so
         ' x3=11, gap=0.25 gives 27.5, which rounds to 28. It is recomputed on every paint, so a
