@@ -364,8 +364,8 @@ Partial Public Class Form1
                 ' DrawImage takes the destination first, so the area from the screenshot is drawn
                 ' into a 172 by 168 rectangle. This doubles both sides: 86 becomes 172 and 84
                 ' becomes 168.
-                Dim destRect As New Rectangle(x, y, w, h)
-                Dim srcRect As New Rectangle(0, 0, 172, 168)
+                Dim srcRect As New Rectangle(x, y, w, h)
+                Dim destRect As New Rectangle(0, 0, 172, 168)
                 ' A Bitmap loaded from a file keeps that file locked until it is disposed below.
                 Dim bmp2 = New Bitmap(toname)
                 With PictureBox1
@@ -375,7 +375,7 @@ Partial Public Class Form1
 
                 ' Nearest neighbour keeps the doubled pixels as sharp 2 by 2 blocks.
                 g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                g.DrawImage(bmp2, srcRect, destRect, GraphicsUnit.Pixel)
+                g.DrawImage(bmp2, destRect, srcRect, GraphicsUnit.Pixel)
                 If CheckBox6.Checked = True Then
                     ' The bounding box -41, -39, 250, 250 centres on (84, 86), the same origin the
                     ' mouse handler measures from. The farthest corner of the 172 by 168 area is

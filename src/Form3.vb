@@ -3,8 +3,8 @@ Public Class Form3
     Private Sub Form3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, Me.MouseMove
 
 
-        Dim Location = Me.PointToClient(MousePosition)
-        Dim X As Integer = Location.X, Y As Integer = Location.Y
+        Dim pos = Me.PointToClient(MousePosition)
+        Dim X As Integer = pos.X, Y As Integer = pos.Y
         Dim dX, dY As Integer
         Dim Theta As Single
         If e.Button = Windows.Forms.MouseButtons.Left Then
