@@ -192,10 +192,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim box0 As Integer
-        Dim range, wea, number2 As String
-        range = Label11.Text
-        wea = Label18.Text
-        number2 = Label7.Text
         ' box0 stays 0 when none of the four entries is selected.
         Select Case ComboBox1.SelectedIndex
             Case 0 : box0 = 100
@@ -213,8 +209,8 @@ Partial Public Class Form1
         ' "250y" becomes "250".
         objStreamWriter.WriteLine(ComboBox2.Text & "," & TextBox1.Text & "," & TextBox2.Text _
         & "," & TextBox3.Text & "," & TextBox4.Text & "," & TextBox5.Text & "," & box0 _
-        & "," & club & "," & range.Replace("y", "") & "," & wea.Replace(" bx", "") _
-        & "," & number2.Replace("%", ""))
+        & "," & club & "," & Label11.Text.Replace("y", "") & "," & Label18.Text.Replace(" bx", "") _
+        & "," & Label7.Text.Replace("%", ""))
 
         ' Close flushes the buffered row to disk.
         objStreamWriter.Close()
@@ -319,9 +315,8 @@ Partial Public Class Form1
                 ListBox1.Items.Add(fnames)
             Next
             If ListBox1.Items.Count > 0 Then
-                Dim m As Integer = ListBox1.Items.Count - 1
                 ' The last entry of the listing is the one cropped.
-                toname = ListBox1.Items.Item(m)
+                toname = ListBox1.Items.Item(ListBox1.Items.Count - 1)
                 ' Each screen size index gives the position of an 86 by 84 area. With no selection
                 ' all four values stay 0 and nothing is copied.
                 Select Case ComboBox3.SelectedIndex
